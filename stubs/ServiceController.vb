@@ -88,8 +88,8 @@ Public Class ServiceController
         Dim i As Integer
 
         For i = 0 To linhas.Length - 1
-            campos = linhas(i).Split("|"c)
-            If Not linhas(i).StartsWith("#") AndAlso campos.Length = 4 AndAlso campos(0) = mServiceName Then
+            If linhas(i).StartsWith(mServiceName & "|") Then
+                campos = linhas(i).Split("|"c)
                 campos(2) = estado.ToString
                 linhas(i) = String.Join("|", campos)
             End If
