@@ -27,11 +27,11 @@ Public Class frmMainTests
         Return item.Text & "|" & item.SubItems(1).Text & "|" & item.SubItems(2).Text
     End Function
 
-    ' Selects row i and raises the list's Click, as a mouse click on the row does.
+    ' Selects row i (none when i is -1) and raises the list's Click, as a mouse click on the row does.
     Private Sub ClicaLinha(ByVal i As Integer)
         Dim lvw As ListView = Controle("lvwServices")
         lvw.SelectedItems.Clear()
-        lvw.Items(i).Selected = True
+        If i >= 0 Then lvw.Items(i).Selected = True
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
             .Invoke(lvw, {EventArgs.Empty})
     End Sub
@@ -52,6 +52,9 @@ Public Class frmMainTests
         Assert.Equal({True, False}, {Controle("cmdParar").Enabled, Controle("cmdIniciar").Enabled})
         ClicaLinha(2)
         Assert.Equal({False, False}, {Controle("cmdParar").Enabled, Controle("cmdIniciar").Enabled})
+        ClicaLinha(0)
+        ClicaLinha(-1)
+        Assert.Equal({True, False}, {Controle("cmdParar").Enabled, Controle("cmdIniciar").Enabled})
     End Sub
 
     <Fact>

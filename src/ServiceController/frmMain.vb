@@ -51,7 +51,7 @@ Public Class frmMain
 
     Private Sub lvwServices_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvwServices.Click
 
-        If Not lvwServices.SelectedItems(0).Text = "" Then
+        If lvwServices.SelectedItems.Count > 0 AndAlso Not lvwServices.SelectedItems(0).Text = "" Then
 
             ' Compares against the Status enum names written in LeSvcs; pending or paused states
             ' disable both buttons.
